@@ -1,0 +1,103 @@
+''' <summary>
+''' Tileset picker. The shared ChoosingTiles holds the selected tile numbers for other forms.
+''' </summary>
+Public Class tileform
+
+    Private buffer As Bitmap
+    Public Shared ChoosingTilesSize As Binallysize
+    Public TileSize As Binallysize
+    Public Shared ChoosingTiles(0) As Integer
+
+    Private StartPos As Point
+    Private ExitPos As Point
+
+    Private StartTile As Integer
+    Private ExitTile As Integer
+
+    Private Sub tileform_Load(sender As Object, e As EventArgs) Handles Me.Load
+        LoadTilesetForm()
+    End Sub
+
+    Private Sub tileform_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
+        StartPos = e.Location
+        ' Forwarding lets a click alone select a tile without any movement.
+        tileform_MouseMove(sender, e)
+    End Sub
+
+    Private Sub tileform_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+        ExitPos = e.Location
+    End Sub
+
+    Private Sub tileform_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+        If Me.Enabled = False Then Exit Sub
+
+        ExitPos = e.Location
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            Select Case Main.LTool
+                Case 0
+                    ' The tileset is 16 tiles wide. For example, with TileSize 32×32, a click at
+                    ' (70,40) gives 2 + 1*16 = 18.
+                    ChoosingTiles(0) = Math.Floor(e.X / (TileSize.x)) + Math.Floor(e.Y / (TileSize.y)) * 16
+                    Me.Text = "タイルセット" & "　選択中タイル ＃" & ChoosingTiles(0).ToString
+                Case 1
+                    GetTiles()
+                    Me.Text = "タイルセット"
+            End Select
+
+        End If
+
+        Paintbuffer()
+
+        Me.Refresh()
+    End Sub
+    Private Sub Paintbuffer()
+        Dim gr As Graphics = Graphics.FromImage(buffer)
+
+        Dim pen As New Pen(Brushes.White)
+
+        pen.Width = 0.5
+        pen.DashStyle = Drawing2D.DashStyle.DashDotDot
+        gr.Clear(Color.Black)
+
+
+        gr.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+        gr.DrawImage(General.TileSource, New Point(0, 0))
+
+        Dim rect As Rectangle
+
+        For i = 0 To ChoosingTiles.Length - 1
+            ' Outlines are drawn at 16 px source scale, so tile 18 is at (32,16). Paint then
+            ' stretches the buffer.
+            rect = New Rectangle(ChoosingTiles(i) Mod 16 * 16, Math.Floor(ChoosingTiles(i) / 16) * 16, 16, 16)
+            gr.DrawRectangle(pen, rect)
+        Next
+
+        gr.Dispose()
+    End Sub
+
+    Private Sub tileform_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        If Me.Enabled = False Then Exit Sub
+
+
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+
+        ' Stretching to the client area is why TileSize must follow ClientSize.
+        e.Graphics.DrawImage(buffer, Me.ClientRectangle)
+    End Sub
+
+    Private Sub tileform_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+
+
+        If Main.IsUsingFile = False Then
+            Exit Sub
+        End If
+
+
+        If General.TileSource Is Nothing Then Exit Sub
+
+        ' For example, a client 512 wide with Tsize.Width 256 gives a TileSize.x of 32.
+        TileSize.x = 16 * (ClientSize.Width / Tsize.Width)
+        TileSize.y = 16 * (ClientSize.Height / Tsize.Height)
+
+    End Sub
+End Class
