@@ -74,6 +74,18 @@ Public Module General
 
 
     ''' <summary>
+    ''' pxm読み込み
+    ''' </summary>
+    Private Sub PXMLoad()
+        ' "PXM" and one byte, width and height as 16-bit little-endian, then one byte per tile, row by row.
+        Dim data() As Byte = My.Computer.FileSystem.ReadAllBytes(IO.Path.GetDirectoryName(Exepath) & "\data\Stage\" & MapsSt(MapIndex).IDName & ".pxm")
+        AddSize = New Binallysize(BitConverter.ToUInt16(data, 4), BitConverter.ToUInt16(data, 6))
+        ReDim ADDRESS(AddSize.x * AddSize.y - 1)
+        Array.Copy(data, 8, ADDRESS, 0, ADDRESS.Length)
+        Main.cleanSetADD(False) '空のシート
+    End Sub
+
+    ''' <summary>
     ''' 指定された文字列内で開始文字列と終了文字列に囲まれた文字列を返す
     ''' </summary>
     ''' <param name="str">文字列</param>
