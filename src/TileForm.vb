@@ -50,6 +50,38 @@ Public Class tileform
 
         Me.Refresh()
     End Sub
+    ''' <summary>
+    ''' 読み込んだタイルセットでフォームを作り直す
+    ''' </summary>
+    Public Sub LoadTilesetForm()
+        buffer = New Bitmap(Tsize.Width, Tsize.Height)
+        ' 16 px a tile, so the client area is the tileset's own size.
+        ClientSize = Tsize
+        tileform_SizeChanged(Me, EventArgs.Empty)
+        Paintbuffer()
+    End Sub
+
+    ''' <summary>
+    ''' ドラッグした範囲のタイルを選択
+    ''' </summary>
+    Private Sub GetTiles()
+        ' Both corners as tile columns and rows, kept within the tileset.
+        Dim x1 As Integer = Math.Min(Math.Max(Math.Floor(StartPos.X / TileSize.x), 0), TBsize.x - 1)
+        Dim y1 As Integer = Math.Min(Math.Max(Math.Floor(StartPos.Y / TileSize.y), 0), TBsize.y - 1)
+        Dim x2 As Integer = Math.Min(Math.Max(Math.Floor(ExitPos.X / TileSize.x), 0), TBsize.x - 1)
+        Dim y2 As Integer = Math.Min(Math.Max(Math.Floor(ExitPos.Y / TileSize.y), 0), TBsize.y - 1)
+
+        StartTile = Math.Min(x1, x2) + Math.Min(y1, y2) * 16
+        ExitTile = Math.Max(x1, x2) + Math.Max(y1, y2) * 16
+        ChoosingTilesSize = New Binallysize(Math.Abs(x2 - x1) + 1, Math.Abs(y2 - y1) + 1)
+        ReDim ChoosingTiles(ChoosingTilesSize.x * ChoosingTilesSize.y - 1)
+        For j = 0 To ChoosingTilesSize.y - 1
+            For i = 0 To ChoosingTilesSize.x - 1
+                ChoosingTiles(i + j * ChoosingTilesSize.x) = StartTile + i + j * 16
+            Next
+        Next
+    End Sub
+
     Private Sub Paintbuffer()
         Dim gr As Graphics = Graphics.FromImage(buffer)
 
@@ -68,7 +100,7 @@ Public Class tileform
         For i = 0 To ChoosingTiles.Length - 1
             ' Outlines are drawn at 16 px source scale, so tile 18 is at (32,16). Paint then
             ' stretches the buffer.
-            rect = New Rectangle(ChoosingTiles(i) Mod 16 * 16, Math.Floor(ChoosingTiles(i) / 16) * 16, 16, 16)
+            rect = New Rectangle((ChoosingTiles(i) Mod 16) * 16, Math.Floor(ChoosingTiles(i) / 16) * 16, 16, 16)
             gr.DrawRectangle(pen, rect)
         Next
 
