@@ -101,7 +101,7 @@ Public Class Main
             For Selectchip = 0 To SelectTilesSize.y - 1
                 For Selectmain = 0 To SelectTilesSize.x - 1
                     Dim destination2 As Rectangle
-                    destination2 = New Rectangle(SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) Mod AddSize.x * BufSize, Math.Floor(SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) / AddSize.x) * BufSize, BufSize, BufSize)
+                    destination2 = New Rectangle((SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) Mod AddSize.x) * BufSize, Math.Floor(SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) / AddSize.x) * BufSize, BufSize, BufSize)
                     g.DrawRectangle(p, New Rectangle(destination2.X, destination2.Y, BufSize - 1, BufSize - 1))
 
                 Next
@@ -293,6 +293,53 @@ Public Class Main
     Private Sub ChipScroll(sender As Object, e As ScrollEventArgs) Handles Xbar.Scroll, Ybar.Scroll
         Refresh()
     End Sub
+
+    Private Sub Area_MouseDown(sender As Object, e As MouseEventArgs) Handles Area.MouseDown
+        If IsUsingFile = False Then Return
+        StartPos = e.Location
+        StartTile = PutTiles(e)
+        Refresh()
+    End Sub
+
+    Private Sub Area_MouseMove(sender As Object, e As MouseEventArgs) Handles Area.MouseMove
+        If IsUsingFile = False Then Return
+        PutTiles(e)
+        Refresh()
+    End Sub
+
+    Private Sub Area_MouseUp(sender As Object, e As MouseEventArgs) Handles Area.MouseUp
+        If IsUsingFile = False Then Return
+        ExitPos = e.Location
+        ExitTile = PutTiles(e)
+        Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' ポインタの下のセルに、押されたボタンのツールで書き込む。SelectTilesにはブロックが重なるセル
+    ''' </summary>
+    ''' <returns>ポインタの下のセル、マップの外は-1</returns>
+    Private Function PutTiles(e As MouseEventArgs) As Integer
+        Dim x As Integer = (e.X + Xbar.Value) \ BufSize
+        Dim y As Integer = (e.Y + Ybar.Value) \ BufSize
+        Dim tool As Integer = -1
+        If e.Button = MouseButtons.Left Then tool = LTool
+        If e.Button = MouseButtons.Right Then tool = RTool
+
+        SelectTilesSize = Nothing
+        If x < 0 OrElse y < 0 OrElse x >= AddSize.x OrElse y >= AddSize.y Then Return -1
+
+        ' The block is cut at the map's right and bottom edges.
+        SelectTilesSize = New Binallysize(Math.Min(tileform.ChoosingTilesSize.x, AddSize.x - x), Math.Min(tileform.ChoosingTilesSize.y, AddSize.y - y))
+        ReDim SelectTiles(SelectTilesSize.x * SelectTilesSize.y - 1)
+        For j = 0 To SelectTilesSize.y - 1
+            For i = 0 To SelectTilesSize.x - 1
+                SelectTiles(i + j * SelectTilesSize.x) = x + i + (y + j) * AddSize.x
+                If tool = 1 Then SetADD(x + i + (y + j) * AddSize.x) = tileform.ChoosingTiles(i + j * tileform.ChoosingTilesSize.x)
+            Next
+        Next
+        If tool = 0 Then SetADD(x + y * AddSize.x) = tileform.ChoosingTiles(0)
+        Return x + y * AddSize.x
+    End Function
 
     Private Sub Menu_Close_Click(sender As Object, e As EventArgs) Handles Menu_Close.Click
         IsUsingFile = False
