@@ -419,7 +419,7 @@ Public Class Main
 
     Private Sub Add_map(sender As Object, e As EventArgs) Handles Menu_add.Click
         AddMap()
-        ActiveMap += 1
+        ActiveMap = SetADDMaps.Count - 1
         UsingMap(ActiveMap)
         MapList.listload()
     End Sub

@@ -7,13 +7,13 @@ Public Class MapList
         If mapslist.SelectedIndex = -1 Then Exit Sub
 
         If MsgBox("選択してる項目を消す？", MsgBoxStyle.Question + vbYesNo) = MsgBoxResult.Yes Then
-            If Main.SetADDMaps.Count > 0 Then
+            If Main.SetADDMaps.Count > 1 Then
                 ' SetADDMaps and the list items are parallel by index, so both are removed at the
                 ' same position.
                 Main.SetADDMaps.RemoveAt(mapslist.SelectedIndex)
                 mapslist.Items.RemoveAt(mapslist.SelectedIndex)
-                ' Selects the last sheet. When none are left, the index is -1, which clears the
-                ' selection and the change handler exits early.
+                ' The indexes have moved, so the change handler makes the last sheet the edited one.
+                Main.ActiveMap = -1
                 mapslist.SelectedIndex = Main.SetADDMaps.Count - 1
             Else
                 MsgBox("これ以上消せない・・・", MsgBoxStyle.Exclamation)
@@ -32,7 +32,7 @@ Public Class MapList
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         Main.AddMap()
-        Main.ActiveMap += 1
+        Main.ActiveMap = Main.SetADDMaps.Count - 1
 
         Main.UsingMap(Main.ActiveMap)
         listload()
