@@ -70,6 +70,7 @@ Public Class CodeOpen
         ' An empty selection reports -1.
         If ListBox1.SelectedIndex = -1 Then Exit Sub
         SetADD = SetADDMaps(ListBox1.SelectedIndex)      '指定されたmapを読み込み
+        Main.ActiveMap = ListBox1.SelectedIndex
 
         ' Repaints the main form after SetADD changes.
         Main.Refresh()
