@@ -342,11 +342,12 @@ Public Class Main
     End Function
 
     Private Sub Menu_Close_Click(sender As Object, e As EventArgs) Handles Menu_Close.Click
+        ' Closed while still enabled: Mono ignores Close on a disabled form.
+        tileform.Close()
         IsUsingFile = False
         Menu_Recent.Enabled = System.IO.File.Exists(SettingPath)
 
         TileSource = Nothing
-        tileform.Close()
 
         MapList.Close()
         CodeOpen.Close()
@@ -457,6 +458,7 @@ Public Class Main
         AddMap()
         ActiveMap = 0
         UsingMap(ActiveMap)
+        MapList.listload()
         Refresh()
 
     End Sub
