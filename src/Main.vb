@@ -447,6 +447,8 @@ Public Class Main
     End Sub
     Private Sub クリアToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Menu_Kill.Click
         cleanSetADD(Zero)
+        ' Without auto-zero the cleared sheet is a new array, so it is stored again.
+        SetADDMaps(ActiveMap) = SetADD
         Refresh()
     End Sub
 
