@@ -457,8 +457,8 @@ Public Class Main
         SetADDMaps.RemoveRange(0, SetADDMaps.Count)
         cleanSetADD(Zero)
         SetADDMaps.Add(SetADD)
-        AddMap()
         ActiveMap = 0
+        AddMap()
         UsingMap(ActiveMap)
         MapList.listload()
         Refresh()
