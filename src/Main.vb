@@ -458,7 +458,6 @@ Public Class Main
         cleanSetADD(Zero)
         SetADDMaps.Add(SetADD)
         ActiveMap = 0
-        AddMap()
         UsingMap(ActiveMap)
         MapList.listload()
         Refresh()

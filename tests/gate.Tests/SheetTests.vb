@@ -61,6 +61,7 @@ Public Class SheetTests
         f.Menu_del.PerformClick()
         said()
         Assert.Equal(0, f.ActiveMap)
+        Assert.Equal(1, Main.SetADDMaps.Count)
         Assert.Same(Sheet(0), Main.SetADD)
         Assert.All(Main.SetADDMaps.Cast(Of Integer()), Sub(s) Assert.DoesNotContain(5, s))
         Assert.Equal(Main.SetADDMaps.Count, gate.My.MyProject.Forms.MapList.mapslist.Items.Count)
