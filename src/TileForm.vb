@@ -36,8 +36,8 @@ Public Class tileform
             Select Case Main.LTool
                 Case 0
                     ' The tileset is 16 tiles wide. For example, with TileSize 32×32, a click at
-                    ' (70,40) gives 2 + 1*16 = 18.
-                    ChoosingTiles(0) = Math.Floor(e.X / (TileSize.x)) + Math.Floor(e.Y / (TileSize.y)) * 16
+                    ' (70,40) gives 2 + 1*16 = 18. A drag past an edge keeps the edge tile.
+                    ChoosingTiles(0) = Math.Min(Math.Max(Math.Floor(e.X / (TileSize.x)), 0), TBsize.x - 1) + Math.Min(Math.Max(Math.Floor(e.Y / (TileSize.y)), 0), TBsize.y - 1) * 16
                     Me.Text = "タイルセット" & "　選択中タイル ＃" & ChoosingTiles(0).ToString
                 Case 1
                     GetTiles()

@@ -20,6 +20,11 @@ Public Class TilesetTests
         Click(5 * 16 + 3, 16 + 3)
         Assert.Equal(21, tileform.ChoosingTiles(0))
         Assert.EndsWith("＃21", window.Text)
+        ' Dragged past the edges, the pick stays on the tileset's edge tiles.
+        Mouse(window, "MouseMove", MouseButtons.Left, -5, 16 + 3)
+        Assert.Equal(16, tileform.ChoosingTiles(0))
+        Mouse(window, "MouseMove", MouseButtons.Left, 300, -5)
+        Assert.Equal(15, tileform.ChoosingTiles(0))
 
         window.ClientSize = New Size(512, 64)
         Click(10 * 32 + 5, 32 + 5)
