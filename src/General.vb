@@ -160,11 +160,15 @@ Public Module General
     Private Function TilesetLoad() As Boolean
         Dim pbm As String = IO.Path.GetDirectoryName(Exepath) & "\data\Stage\Prt" & MapsSt(MapIndex).TileSet.Trim & ".pbm"
         Dim bmp As String = IO.Path.ChangeExtension(pbm, "bmp") '拡張子変更
-        ' The tileset is renamed to .bmp only for loading and is renamed back to .pbm right after.
+        ' The tileset is renamed to .bmp only for loading and is renamed back to .pbm right after,
+        ' also when it fails to load.
         System.IO.File.Move(pbm, bmp) '一旦変更
-        ' CreateImage closes its stream, which releases the file before the rename back.
-        TileSource = CreateImage(bmp) 'bmpのまま読み込み
-        System.IO.File.Move(bmp, pbm)
+        Try
+            ' CreateImage closes its file, which releases it before the rename back.
+            TileSource = CreateImage(bmp) 'bmpのまま読み込み
+        Finally
+            System.IO.File.Move(bmp, pbm)
+        End Try
         Return True
     End Function
 
@@ -178,10 +182,13 @@ Public Module General
         '画像ファイルのFileStreamを作成
         Dim fs As New System.IO.FileStream(filename, _
             System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        'Imageオブジェクトを作成
-        Dim img As Image = Image.FromStream(fs)
+        ' The Image keeps reading its stream for its lifetime, so it gets a copy in memory.
+        Dim ms As New System.IO.MemoryStream()
+        fs.CopyTo(ms)
         '後始末
         fs.Close()
+        'Imageオブジェクトを作成
+        Dim img As Image = Image.FromStream(ms)
         '結果を返す
         Return img
     End Function

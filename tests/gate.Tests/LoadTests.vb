@@ -32,6 +32,17 @@ Public Class LoadTests
         Assert.Equal(0, Main.SetADDMaps.Count)
         Assert.True(f.Menu_Load.Enabled)
         Assert.True(f.Menu_Recent.Enabled)
+
+        ' A tileset that is no image fails the load and keeps its name.
+        Main.Exepath = gamegen.GameFolder.Write(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName()))
+        Dim tileset As String = IO.Path.Combine(IO.Path.GetDirectoryName(Main.Exepath), "data", "Stage", "PrtMimi.pbm")
+        IO.File.WriteAllBytes(tileset, {1, 2, 3})
+        Dim title As String = f.Text
+        Pick(0)
+        Assert.ThrowsAny(Of Exception)(Sub() f.Menu_Recent.PerformClick())
+        Assert.True(IO.File.Exists(tileset))
+        f.Menu_Close.PerformClick()
+        f.Text = title
     End Sub
 
     <Fact>
