@@ -107,6 +107,7 @@ Public Class Main
                 Next
             Next
         End If
+        p.Dispose()
         g.Dispose()
     End Sub
 
@@ -126,9 +127,9 @@ Public Class Main
             If Selectmapdialog.ShowDialog() = DialogResult.OK Then
 
                 myLoading()
-                Me.Text = My.Application.Info.Title
 
             End If
+            Me.Text = My.Application.Info.Title
 
         End If
 
@@ -345,7 +346,7 @@ Public Class Main
         ' Closed while still enabled: Mono ignores Close on a disabled form.
         tileform.Close()
         IsUsingFile = False
-        Menu_Recent.Enabled = System.IO.File.Exists(SettingPath)
+        Menu_Recent.Enabled = System.IO.File.Exists(Exepath)
 
         TileSource = Nothing
 

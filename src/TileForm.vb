@@ -104,6 +104,7 @@ Public Class tileform
             gr.DrawRectangle(pen, rect)
         Next
 
+        pen.Dispose()
         gr.Dispose()
     End Sub
 
