@@ -185,6 +185,7 @@ Public Module General
         ' The Image keeps reading its stream for its lifetime, so it gets a copy in memory.
         Dim ms As New System.IO.MemoryStream()
         fs.CopyTo(ms)
+        ms.Position = 0
         '後始末
         fs.Close()
         'Imageオブジェクトを作成
