@@ -35,9 +35,9 @@ Public Class SelectMap
         Dim data() As Byte = My.Computer.FileSystem.ReadAllBytes(Path)
         Dim startaddr As Integer = &H169010
         Dim splitList As Integer = -1
-        Dim finish As Boolean = 0
+        Dim finish As Boolean = False
         Dim tmp(199) As Byte
-        Dim skip As Boolean = 1
+        Dim skip As Boolean = True
         Dim lineCounter As Byte = 0
         Dim lineCounter2 As Byte
         Dim SearchingString As String = Nothing
@@ -51,7 +51,7 @@ Public Class SelectMap
                 splitList += 1
                 lineCounter = 0
                 lineCounter2 = 0
-                skip = 0
+                skip = False
             End If
 
 
