@@ -23,7 +23,7 @@ Public Class SelectMap
         ' この呼び出しはデザイナーで必要です。
         InitializeComponent()
         SearchExe(Path)
-        SortList()
+        ListMaps()
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
     End Sub
 
@@ -34,7 +34,7 @@ Public Class SelectMap
     Public Sub SearchExe(Path As String)
         Dim data() As Byte = My.Computer.FileSystem.ReadAllBytes(Path)
         Dim startaddr As Integer = &H169010
-        Dim splitList As Integer = -1
+        Dim record As Integer = -1
         Dim finish As Boolean = False
         Dim tmp(199) As Byte
         Dim skip As Boolean = True
@@ -48,7 +48,7 @@ Public Class SelectMap
             If skip Then
                 ' Redim to the old length adds one slot for the new record.
                 ReDim Preserve Main.MapsSt(Main.MapsSt.Length)
-                splitList += 1
+                record += 1
                 lineCounter = 0
                 lineCounter2 = 0
                 skip = False
@@ -57,11 +57,11 @@ Public Class SelectMap
 
             ' Worked offsets: (0,0) gives +0 for 32 bytes, (1,0) gives +32 for 36 bytes, and (1,1)
             ' gives +165 for 35 bytes.
-            Array.Copy(data, (startaddr + 32 * lineCounter2) + splitList * 200 + lineCounter * 133, tmp, 0, 36 - lineCounter + 4 * (lineCounter2 - 1))
+            Array.Copy(data, (startaddr + 32 * lineCounter2) + record * 200 + lineCounter * 133, tmp, 0, 36 - lineCounter + 4 * (lineCounter2 - 1))
             SearchingString = ConvertByteArrayToString(tmp)
 
 
-            Array.Copy(data, startaddr + ((splitList + 1) * 200), tmp, 0, 200)
+            Array.Copy(data, startaddr + ((record + 1) * 200), tmp, 0, 200)
             ' A following record made of only 255 bytes ends the scan, and the current record's
             ' slot is dropped.
             If tmp.Min = 255 Then 'げんだいを超えたら終わり
@@ -99,7 +99,7 @@ Public Class SelectMap
         Loop
     End Sub
 
-    Private Sub SortList()
+    Private Sub ListMaps()
         For i = 0 To Main.MapsSt.Length - 1
             maplist.Items.Add(Main.MapsSt(i).MapName)
         Next
@@ -108,7 +108,7 @@ Public Class SelectMap
 
     Private Function ConvertByteArrayToString(ByVal byteArray() As Byte) As String
 
-        Dim area As System.Text.Encoding = System.Text.Encoding.GetEncoding("SHIFT_JIS")
+        Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding("SHIFT_JIS")
         Dim i As Integer = 0
         Dim strData As String
         For j = 0 To byteArray.Length - 1
@@ -120,7 +120,7 @@ Public Class SelectMap
         ' With no zero byte, i stays 0 and the result is empty, just as for a leading zero.
         Dim tmp((i - 1)) As Byte
         Array.Copy(byteArray, 0, tmp, 0, i)
-        strData = area.GetString(tmp)
+        strData = sjis.GetString(tmp)
 
 
         Return strData
