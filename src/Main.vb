@@ -57,7 +57,7 @@ Public Class Main
         If IsUsingFile = False Then
             Return
         End If
-        Dim chip, chipx, Chipmain, Chipsub As Integer
+        Dim chipy, chipx, Chipmain, Chipsub As Integer
         Dim destination As Rectangle
         buffer = New Bitmap(AddSize.x * BufSize, AddSize.y * BufSize)
         Dim g As Graphics = Graphics.FromImage(buffer)
@@ -69,13 +69,13 @@ Public Class Main
         p.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         p.DashCap = DashCap.Flat
 
-        For chip = 0 To AddSize.y - 1
+        For chipy = 0 To AddSize.y - 1
             For chipx = 0 To AddSize.x - 1
                 ' ADDRESS and SetADD are row-major (index = x + y * AddSize.x) and must each hold
                 ' AddSize.x * AddSize.y entries.
-                Chipmain = ADDRESS(chipx + chip * AddSize.x)
-                Chipsub = SetADD(chipx + chip * AddSize.x)
-                destination = New Rectangle(chipx * BufSize, chip * BufSize, BufSize + 1, BufSize + 1)
+                Chipmain = ADDRESS(chipx + chipy * AddSize.x)
+                Chipsub = SetADD(chipx + chipy * AddSize.x)
+                destination = New Rectangle(chipx * BufSize, chipy * BufSize, BufSize + 1, BufSize + 1)
                 g.DrawImage(ChipSet(Chipmain), destination)
                 ' -1 marks an empty overlay cell. Only filled cells get the second image and the
                 ' yellow frame.
@@ -97,11 +97,11 @@ Public Class Main
             p.Color = Drawing.Color.White
             p.Width = 1.0F
             p.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
-            Dim Selectchip, Selectmain As Integer
-            For Selectchip = 0 To SelectTilesSize.y - 1
-                For Selectmain = 0 To SelectTilesSize.x - 1
+            Dim Selecty, Selectx As Integer
+            For Selecty = 0 To SelectTilesSize.y - 1
+                For Selectx = 0 To SelectTilesSize.x - 1
                     Dim destination2 As Rectangle
-                    destination2 = New Rectangle((SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) Mod AddSize.x) * BufSize, Math.Floor(SelectTiles(Selectmain + Selectchip * SelectTilesSize.x) / AddSize.x) * BufSize, BufSize, BufSize)
+                    destination2 = New Rectangle((SelectTiles(Selectx + Selecty * SelectTilesSize.x) Mod AddSize.x) * BufSize, Math.Floor(SelectTiles(Selectx + Selecty * SelectTilesSize.x) / AddSize.x) * BufSize, BufSize, BufSize)
                     g.DrawRectangle(p, New Rectangle(destination2.X, destination2.Y, BufSize - 1, BufSize - 1))
 
                 Next
@@ -215,9 +215,9 @@ Public Class Main
 
             Dim rdr As String = reader.ReadLine
             Dim Value As Object = Nothing
-            Dim rdr2 As String = GetEncStr(rdr, "[", "]", Value)
+            Dim Key As String = GetEncStr(rdr, "[", "]", Value)
 
-            Select Case rdr2
+            Select Case Key
 
                 Case "Path"
                     If Not (Value Is Nothing) Then Exepath = Value.ToString
@@ -273,17 +273,17 @@ Public Class Main
 
     End Sub
     Private Sub TileLastNumShow()
-        Dim Chipsubr, Chipsubc, Chipsubm As Integer
+        Dim Sheet, SheetTiles, Cell As Integer
         Dim MapTiles As Integer
         Dim LastTiles As Integer
         ' The active sheet is counted here too, because SetADD and SetADDMaps(ActiveMap) are the
         ' same array, so edits show up without a copy.
-        For Chipsubr = 0 To SetADDMaps.Count - 1
-            Chipsubc = 0
-            For Chipsubm = 0 To SetADDMaps(Chipsubr).Length - 1
-                If SetADDMaps(Chipsubr)(Chipsubm) <> -1 Then Chipsubc += 1
+        For Sheet = 0 To SetADDMaps.Count - 1
+            SheetTiles = 0
+            For Cell = 0 To SetADDMaps(Sheet).Length - 1
+                If SetADDMaps(Sheet)(Cell) <> -1 Then SheetTiles += 1
             Next
-            MapTiles += Chipsubc * 18
+            MapTiles += SheetTiles * 18
         Next
         ' Each placed cell costs 18 out of 19096, counted over every sheet. Example: 10 placed
         ' cells gives (19096 - 180) / 18 = 1050.88, floored to 1050. With nothing placed the count
