@@ -179,7 +179,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If System.IO.File.Exists(SettingPath) Then Readsetting()
 
         Me.SetStyle(ControlStyles.ResizeRedraw, True)
@@ -446,7 +446,7 @@ Public Class Main
             Next
         End If
     End Sub
-    Private Sub クリアToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Menu_Kill.Click
+    Private Sub Menu_Kill_Click(sender As Object, e As EventArgs) Handles Menu_Kill.Click
         cleanSetADD(Zero)
         ' Without auto-zero the cleared sheet is a new array, so it is stored again.
         SetADDMaps(ActiveMap) = SetADD
@@ -481,7 +481,7 @@ Public Class Main
         Toolbox.Activate()
     End Sub
 
-    Private Sub サイズToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Menu_Size.Click
+    Private Sub Menu_Size_Click(sender As Object, e As EventArgs) Handles Menu_Size.Click
         TileSize.Show()
         TileSize.Activate()
     End Sub
