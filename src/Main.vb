@@ -408,7 +408,7 @@ Public Class Main
         ' Copy the active sheet into its own array before cleanSetADD runs. With Zero on,
         ' cleanSetADD rewrites SetADD in place, and that would also wipe the stored sheet, since
         ' it is the same array.
-        SetADDMaps(ActiveMap) = tmp.Clone
+        SetADDMaps(ActiveMap) = tmp
 
         cleanSetADD(Zero)
         SetADDMaps.Add(SetADD)
