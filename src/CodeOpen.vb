@@ -6,7 +6,7 @@ Public Class CodeOpen
       ' [Ctrl]+[A]キーが押されたか調べる
         If e.Control Then
             If e.KeyCode = Keys.A Then
-                ' TextBox1の全選択
+                ' outputの全選択
                 output.SelectAll()
             End If
         End If
