@@ -20,7 +20,7 @@ Public Class EditTests
         Mouse(f.Area, "MouseUp", MouseButtons.Left, 4 * 32 + 5, 2 * 32 + 5)
         Mouse(f.Area, "MouseMove", MouseButtons.None, 6 * 32 + 5, 2 * 32 + 5)
         Assert.Equal({3 + 2 * 12, 4 + 2 * 12}, Enumerable.Range(0, Main.SetADD.Length).Where(Function(i) Main.SetADD(i) = 5))
-        Assert.Equal(1, Main.SetADD.Count(Function(cell) cell <> -1) - 1)
+        Assert.Equal(2, Main.SetADD.Count(Function(cell) cell <> -1))
     End Sub
 
     <Fact>
