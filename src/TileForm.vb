@@ -37,7 +37,7 @@ Public Class tileform
                 Case 0
                     ' The tileset is 16 tiles wide. For example, with TileSize 32×32, a click at
                     ' (70,40) gives 2 + 1*16 = 18. A drag past an edge keeps the edge tile.
-                    ChoosingTiles(0) = Math.Min(Math.Max(Math.Floor(e.X / (TileSize.x)), 0), TBsize.x - 1) + Math.Min(Math.Max(Math.Floor(e.Y / (TileSize.y)), 0), TBsize.y - 1) * 16
+                    ChoosingTiles(0) = TileColumnOrRow(e.X, TileSize.x, TBsize.x) + TileColumnOrRow(e.Y, TileSize.y, TBsize.y) * 16
                     Me.Text = "タイルセット" & "　選択中タイル ＃" & ChoosingTiles(0).ToString
                 Case 1
                     GetTiles()
@@ -66,10 +66,10 @@ Public Class tileform
     ''' </summary>
     Private Sub GetTiles()
         ' Both corners as tile columns and rows, kept within the tileset.
-        Dim x1 As Integer = Math.Min(Math.Max(Math.Floor(StartPos.X / TileSize.x), 0), TBsize.x - 1)
-        Dim y1 As Integer = Math.Min(Math.Max(Math.Floor(StartPos.Y / TileSize.y), 0), TBsize.y - 1)
-        Dim x2 As Integer = Math.Min(Math.Max(Math.Floor(ExitPos.X / TileSize.x), 0), TBsize.x - 1)
-        Dim y2 As Integer = Math.Min(Math.Max(Math.Floor(ExitPos.Y / TileSize.y), 0), TBsize.y - 1)
+        Dim x1 As Integer = TileColumnOrRow(StartPos.X, TileSize.x, TBsize.x)
+        Dim y1 As Integer = TileColumnOrRow(StartPos.Y, TileSize.y, TBsize.y)
+        Dim x2 As Integer = TileColumnOrRow(ExitPos.X, TileSize.x, TBsize.x)
+        Dim y2 As Integer = TileColumnOrRow(ExitPos.Y, TileSize.y, TBsize.y)
 
         StartTile = Math.Min(x1, x2) + Math.Min(y1, y2) * 16
         ExitTile = Math.Max(x1, x2) + Math.Max(y1, y2) * 16
@@ -81,6 +81,13 @@ Public Class tileform
             Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' 位置をタイルの列か行に。タイルセットの外は端のタイル
+    ''' </summary>
+    Private Function TileColumnOrRow(pos As Integer, tileLength As Integer, tileCount As Integer) As Integer
+        Return Math.Min(Math.Max(Math.Floor(pos / tileLength), 0), tileCount - 1)
+    End Function
 
     Private Sub Paintbuffer()
         Dim gr As Graphics = Graphics.FromImage(buffer)
